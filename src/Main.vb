@@ -5,8 +5,10 @@ Imports MetroFramework
 Module Data
     Public Core As New ProgramCore
     Public temp As String = IO.Path.GetTempPath
+    Public ServerAddress As String = ConfigurationManager.AppSettings("ServerAddress")
+    Public PingHost As String = ConfigurationManager.AppSettings("PingHost")
 
-    Public Const GetURLPHP_LINK As String = "https://keylock-server.example/software/keylock/geturl.php?version="
+    Public ReadOnly GetURLPHP_LINK As String = ServerAddress & "/software/keylock/geturl.php?version="
 
     Public InstallerDownloadLink As String
     Public InstallDownloadRunning As Integer
@@ -17,7 +19,7 @@ Public Class ProgramCore
         Try
             If PingInternetCheck() = False Then
                 Using Client = New WebClient()
-                    Using clientStream = Client.OpenRead("https://keylock-server.example")
+                    Using clientStream = Client.OpenRead(ServerAddress)
                         Return True
                     End Using
                 End Using
@@ -32,7 +34,7 @@ Public Class ProgramCore
         Try
             Dim pingChecker As Ping = New Ping
             Dim pingbytes As Byte() = New Byte(31) {}
-            Dim reply As PingReply = pingChecker.Send("8.8.8.8", 1000, pingbytes, New PingOptions)
+            Dim reply As PingReply = pingChecker.Send(PingHost, 1000, pingbytes, New PingOptions)
             If reply.Status = IPStatus.Success Then
                 Return True
             Else
