@@ -58,7 +58,7 @@ Public Class frmDownload
         Dim percentage As Double = bytesReceived / totalBytes * 100
 
         lblDownloaded.Text = Convert.ToString(Convert.ToInt32(bytesReceived / 1024 / 1024)) & " / " & Convert.ToString(Convert.ToInt32(totalBytes / 1024 / 1024)) & " MB"
-        prgDownload.Value = Integer.Parse(Math.Truncate(percentage).ToString())
+        If totalBytes > 0 Then prgDownload.Value = Integer.Parse(Math.Truncate(percentage).ToString())
     End Sub
     Private Sub DownloadInstaller_DownloadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
         If IO.File.Exists(temp & "\KeyLock\install.exe") Then

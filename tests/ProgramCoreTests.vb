@@ -14,6 +14,14 @@ Public Class ProgramCoreTests
     End Sub
 
     <Fact>
+    Public Sub DownloadProgressWithoutTotalSizeLeavesTheBarAtZero()
+        Dim form As New frmDownload
+        Dim progress = GetType(Net.DownloadProgressChangedEventArgs).GetConstructors(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)(0).Invoke({0, Nothing, 1024L, -1L})
+        GetType(frmDownload).GetMethod("DownloadInstaller_ProgressChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {Nothing, progress})
+        Assert.Equal(0, form.prgDownload.Value)
+    End Sub
+
+    <Fact>
     Public Sub RegistrationKeyIsRefused()
         Assert.Equal("incorrect_key", Core.SendRequest(GetURLPHP_LINK & "ABCD-1234"))
     End Sub
