@@ -5,7 +5,7 @@ Public Class frmDownload
     Private Sub frmDownload_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Environment.Exit(0)
     End Sub
-    Private Sub doDownload_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmDownload_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim HasInternetConnection As Boolean = Core.CheckInternetConnection
 
         If HasInternetConnection = True Then
@@ -34,7 +34,7 @@ Public Class frmDownload
     'Installer downloading
     Dim DownloadClient As WebClient
 
-    Dim CancelAsync As Integer
+    Dim DownloadStopped As Integer
     Private Sub DownloadInstaller()
         If Not IO.Directory.Exists(temp & "\KeyLock") Then IO.Directory.CreateDirectory(temp & "\KeyLock")
         Try
@@ -64,7 +64,7 @@ Public Class frmDownload
         If IO.File.Exists(temp & "\KeyLock\install.exe") Then
             DownloadClient.Dispose()
             Try
-                If CancelAsync = 0 Then
+                If DownloadStopped = 0 Then
                     Process.Start(temp & "\KeyLock\install.exe")
                 Else
                     Exit Sub
@@ -92,7 +92,7 @@ Public Class frmDownload
     End Sub
     Private Sub StopDownload(ByVal CancelAsync As Boolean, ByVal DisposeClient As Boolean)
         'Stop download
-        Me.CancelAsync = 1
+        DownloadStopped = 1
 
         If CancelAsync = True Then DownloadClient.CancelAsync()
         If DisposeClient = True Then DownloadClient.Dispose()
