@@ -70,11 +70,8 @@ Public Class ProgramCore
     End Sub
     Public Function SendRequest(ByVal url As String) As String
         Try
-
             Using client = New WebClient()
-                Dim contents As String = client.DownloadString(New Uri(url))
-
-                Return contents
+                Return client.DownloadString(New Uri(url))
             End Using
         Catch ex As WebException
             MessageBox.Show("Error while receiving data from the server:" & vbLf & ex.Message, "Server Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -6,11 +6,7 @@ Public Class frmDownload
         Environment.Exit(0)
     End Sub
     Private Sub frmDownload_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim HasInternetConnection As Boolean = Core.CheckInternetConnection
-
-        If HasInternetConnection = True Then
-
-        Else
+        If Not Core.CheckInternetConnection() Then
             MetroMessageBox.Show(Me, "Installation failed: no stable network connection found", "KeyLock Installation", MessageBoxButtons.OK, MessageBoxIcon.Error)
             InstallDownloadRunning = 0
             Me.Close()
@@ -52,13 +48,13 @@ Public Class frmDownload
         DownloadClient.DownloadFileAsync(New Uri(InstallerDownloadLink), temp & "\KeyLock\install.exe")
     End Sub
     Private Sub DownloadInstaller_ProgressChanged(ByVal sender As Object, ByVal e As DownloadProgressChangedEventArgs)
-        Dim bytesReceived As Double = Double.Parse(e.BytesReceived.ToString())
-        Dim totalBytes As Double = Double.Parse(e.TotalBytesToReceive.ToString())
+        Dim bytesReceived As Double = e.BytesReceived
+        Dim totalBytes As Double = e.TotalBytesToReceive
 
         Dim percentage As Double = bytesReceived / totalBytes * 100
 
-        lblDownloaded.Text = Convert.ToString(Convert.ToInt32(bytesReceived / 1024 / 1024)) & " / " & Convert.ToString(Convert.ToInt32(totalBytes / 1024 / 1024)) & " MB"
-        If totalBytes > 0 Then prgDownload.Value = Integer.Parse(Math.Truncate(percentage).ToString())
+        lblDownloaded.Text = CInt(bytesReceived / 1024 / 1024) & " / " & CInt(totalBytes / 1024 / 1024) & " MB"
+        If totalBytes > 0 Then prgDownload.Value = CInt(Math.Truncate(percentage))
     End Sub
     Private Sub DownloadInstaller_DownloadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
         If IO.File.Exists(temp & "\KeyLock\install.exe") Then
